@@ -1,0 +1,62 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
+    Friend WithEvents lbl_KyuDt_1Kanshikyusei As System.Windows.Forms.Label
+    Friend WithEvents grbx_KyuDt_Jidai As System.Windows.Forms.GroupBox
+    Friend WithEvents rbtn_KyuDt_Heisei As System.Windows.Forms.RadioButton
+    Friend WithEvents rbtn_KyuDt_Shouwa As System.Windows.Forms.RadioButton
+    Friend WithEvents rbtn_KyuDt_Taisyou As System.Windows.Forms.RadioButton
+    Friend WithEvents rbtn_KyuDt_Meiji As System.Windows.Forms.RadioButton
+    Friend WithEvents LB_KyuDt_input_month As System.Windows.Forms.ListBox
+    Friend WithEvents lbl_KyuDt_1Month As System.Windows.Forms.Label
+    Friend WithEvents LB_KyuDt_input_year As System.Windows.Forms.ListBox
+    Friend WithEvents lbl_KyuDt_1Year As System.Windows.Forms.Label
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents Menu_Close As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TabPage5 As System.Windows.Forms.TabPage
+    Friend WithEvents lbl_KyuDt_notice57 As System.Windows.Forms.Label
+    Friend WithEvents lbl_KyuDt_notice56 As System.Windows.Forms.Label
+    Friend WithEvents lbl_KyuDt_notice55 As System.Windows.Forms.Label
+    Friend WithEvents lbl_KyuDt_notice51 As System.Windows.Forms.Label
+    Friend WithEvents lbl_KyuDt_notice2 As System.Windows.Forms.Label
+    Friend WithEvents lbl_KyuDt_22 As System.Windows.Forms.Label
+    Friend WithEvents lbl_KyuDt_24 As System.Windows.Forms.Label
+    Friend WithEvents lbl_KyuDt_23 As System.Windows.Forms.Label
+    Friend WithEvents lbl_KyuDt_25 As System.Windows.Forms.Label
+    Friend WithEvents lbl_KyuDt_21 As System.Windows.Forms.Label
+    Friend WithEvents lbl_KyuDt_notice21 As System.Windows.Forms.Label
+    Friend WithEvents lbl_KyuDt_notice22 As System.Windows.Forms.Label
+    Friend WithEvents rbtn_KyuDt_Next As System.Windows.Forms.RadioButton
+    Friend WithEvents lbl_KyuDt_1Day As System.Windows.Forms.Label
+    Friend WithEvents lbl_KyuDt_notice1 As System.Windows.Forms.Label
+    Friend WithEvents lbl_KyuDt_notice3 As System.Windows.Forms.Label
+    Friend WithEvents lbl_KyuDt_2Kanshikyusei As System.Windows.Forms.Label
+    Friend WithEvents lbl_KyuDt_notice58 As System.Windows.Forms.Label
+    Friend WithEvents TabPage4 As System.Windows.Forms.TabPage
+    Friend WithEvents PictureBox3 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox4 As System.Windows.Forms.PictureBox
+    Friend WithEvents lbl_KyuDt_43D As System.Windows.Forms.Label
+    Friend WithEvents lbl_KyuDt_42M As System.Windows.Forms.Label
+    Friend WithEvents lbl_KyuDt_41Y As System.Windows.Forms.Label
+    Friend WithEvents lbl_KyuDt_44H As System.Windows.Forms.Label
+    Friend WithEvents lbl_KyuDt_notice41 As System.Windows.Forms.Label
+    Friend WithEvents lbl_KyuDt_notice42 As System.Windows.Forms.Label
+    Friend WithEvents lbl_KyuDt_2Day As System.Windows.Forms.Label
+    Friend WithEvents lbl_KyuDt_notice52 As System.Windows.Forms.Label
+    Friend WithEvents Menu_SaveImage As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents lbl_KyuDt_notice53 As System.Windows.Forms.Label
+    Friend WithEvents lbl_KyuDt_notice54 As System.Windows.Forms.Label
+    Friend WithEvents TabPage3 As System.Windows.Forms.TabPage
+    Friend WithEvents lbl_KyuDt_notice60 As System.Windows.Forms.Label
+    Friend WithEvents lbl_KyuDt_notice59 As System.Windows.Forms.Label
+    Friend WithEvents btn_tab3_1 As System.Windows.Forms.Button
+    Friend WithEvents RichTextBox1 As System.Windows.Forms.RichTextBox
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents btn_tab3_2 As System.Windows.Forms.Button
+
+End Class
