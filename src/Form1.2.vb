@@ -15,6 +15,30 @@ Partial Public Class Form1
 
 
     '九星―九星図-----------------------------------------------------------
+    Private Sub KSKZu()
+        Try
+            '年・月・日・時の順に、九星図と破の印を描く
+            Dim picZu() As PictureBox = {PictureBox1, PictureBox2, PictureBox3, PictureBox4}
+            Dim lblZu() As Label = {lbl_KyuDt_41Y, lbl_KyuDt_42M, lbl_KyuDt_43D, lbl_KyuDt_44H}
+            Dim intKyu() As Integer = {intCurrent_KanShiKyusei.intKyuseiY, intCurrent_KanShiKyusei.intKyuseiM, intCurrent_KanShiKyusei.intKyuseiD, intCurrent_KanShiKyusei.intKyuseiH}
+            Dim intJn() As Integer = {intCurrent_KanShiKyusei.intJnY, intCurrent_KanShiKyusei.intJnM, intCurrent_KanShiKyusei.intJnD, intCurrent_KanShiKyusei.intJnH}
+            Dim strJk() As String = {Current_KanShiKyusei.m_JkY, Current_KanShiKyusei.m_JkM, Current_KanShiKyusei.m_JkD, Current_KanShiKyusei.m_JkH}
+            Dim strTani() As String = {" 年", " 月", " 日", " 刻"}
+
+            For x As Integer = 0 To 3 Step 1
+                Dim bmp As New Bitmap(picZu(x).Width, picZu(x).Height)
+                Dim g As Graphics = Graphics.FromImage(bmp)
+                g.DrawImage(KyuseiZu(intKyu(x)), c_KyuseiZu_X, c_KyuseiZu_Y, KyuseiZu(intKyu(x)).Width, KyuseiZu(intKyu(x)).Height)
+                g.DrawImage(JnZu(intJn(x)), c_JnZu_X_Arry(intJn(x)), c_JnZu_Y_Arry(intJn(x)), JnZu(intJn(x)).Width, JnZu(intJn(x)).Height)
+                g.Dispose()
+                If Not picZu(x).Image Is Nothing Then picZu(x).Image.Dispose()
+                picZu(x).Image = bmp
+                lblZu(x).Text = strJk(x) & c_JnArry(intJn(x)) & " " & c_KyuseiArry(intKyu(x)) & strTani(x)
+            Next
+        Catch ex As Exception
+            MessageBox.Show("エラーNo.9 九星図の表示ができませんでした。")
+        End Try
+    End Sub
 
 
     Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -615,6 +639,123 @@ Partial Public Class Form1
             LB_KyuDt_input_month.SelectedIndex = 0
         Catch ex As Exception
             MsgBox("エラーNo.4 LB_KyuDt_input_year")
+        End Try
+    End Sub
+
+
+    '時刻一覧の「時支」ボタンと「時干」「時九星」の表を作成
+
+    Private Sub KSKtableLabelTm_Load()
+        Try
+            ' 行は子から亥の順。配列の添字は十二支の番号（c_JnTmArryと同じ、亥が0）で、行は(支+11) Mod 12。
+            ReDim KSKtableLblButtonTm_shi(MAXLabelTm_shi)
+            For i As Integer = 0 To MAXLabelTm_shi Step 1
+                KSKtableLblButtonTm_shi(i) = New Button()
+                KSKtableLblButtonTm_shi(i).Name = "KSK_H" + i.ToString("00") 'オプション名称
+                KSKtableLblButtonTm_shi(i).Text = c_JnTmArry(i)
+                KSKtableLblButtonTm_shi(i).BackColor = Color.White
+                KSKtableLblButtonTm_shi(i).Font = New System.Drawing.Font("MS UI Gothic", 11)
+                KSKtableLblButtonTm_shi(i).TextAlign = ContentAlignment.MiddleLeft
+                KSKtableLblButtonTm_shi(i).SetBounds(387, 187 + ((i + 11) Mod 12) * 25, 199, 25)
+                Me.TabPage2.Controls.Add(KSKtableLblButtonTm_shi(i))
+                AddHandler KSKtableLblButtonTm_shi(i).Click, AddressOf KSKtableLblButtonTm_Click
+                AddHandler KSKtableLblButtonTm_shi(i).MouseHover, AddressOf KSKtableLblButton_MouseHover
+                AddHandler KSKtableLblButtonTm_shi(i).MouseMove, AddressOf KSKtableLblButton_MouseMove
+                AddHandler KSKtableLblButtonTm_shi(i).MouseLeave, AddressOf KSKtableLblButton_MouseLeave
+            Next
+        Catch ex As Exception
+            MsgBox("エラーNo.8_1 KSKtableLabelTm_Load()")
+        End Try
+
+        Try
+            ' 時干：0～4は日干の組（甲己,乙庚,丙辛,丁壬,戊癸）の見出し、5 + 組*12 + 時支が各欄。
+            ' calcJikkanJyunishiと同じく、組は日干 Mod 5（0は5）、時支0は12として数える。
+            Dim c_NichikanArry() As String = {"甲己", "乙庚", "丙辛", "丁壬", "戊癸"}
+            ReDim KSKtableLblButtonTm_kan(MAXLabelTm_kan)
+            For x As Integer = 0 To MAXLabelTm_kan Step 1
+                KSKtableLblButtonTm_kan(x) = KSKtableLabelTm_New("KSK_K" + x.ToString("00"))
+                If x < 5 Then
+                    KSKtableLblButtonTm_kan(x).Text = c_NichikanArry(x)
+                    KSKtableLblButtonTm_kan(x).BackColor = Color.LightYellow
+                    KSKtableLblButtonTm_kan(x).SetBounds(53 + x * 55, 156, 56, 31)
+                Else
+                    Dim intKumi As Integer = (x - 5) \ 12
+                    Dim intShi As Integer = (x - 5) Mod 12
+                    Dim intShiZ As Integer = intShi
+                    If intShi = 0 Then intShiZ = 12
+                    KSKtableLblButtonTm_kan(x).Text = c_JkArry((intKumi * 2 + intShiZ) Mod 10)
+                    KSKtableLblButtonTm_kan(x).SetBounds(53 + intKumi * 55, 187 + ((intShi + 11) Mod 12) * 25, 56, 25)
+                End If
+                Me.TabPage2.Controls.Add(KSKtableLblButtonTm_kan(x))
+            Next
+
+            ' 時九星：0,1は陽遁・陰遁、2～7は遁*3 + 日支の組（子午卯酉,辰戌丑未,寅申巳亥）の見出し、
+            ' 8 + (遁*3 + 組)*12 + 時支が各欄。calcKyuseiと同じく、組は日支 Mod 3（0は3）、時支0は12として数える。
+            Dim c_NisshiArry() As String = {"子午卯酉", "辰戌丑未", "寅申巳亥"}
+            ReDim KSKtableLblButtonTm_kyu(MAXLabelTm_kyu)
+            For x As Integer = 0 To MAXLabelTm_kyu Step 1
+                KSKtableLblButtonTm_kyu(x) = KSKtableLabelTm_New("KSK_Q" + x.ToString("00"))
+                If x < 2 Then
+                    KSKtableLblButtonTm_kyu(x).Text = If(x = 0, "陽遁", "陰遁")
+                    KSKtableLblButtonTm_kyu(x).BackColor = Color.MistyRose
+                    KSKtableLblButtonTm_kyu(x).SetBounds(640 + x * 225, 125, 226, 31)
+                ElseIf x < 8 Then
+                    KSKtableLblButtonTm_kyu(x).Text = c_NisshiArry((x - 2) Mod 3)
+                    KSKtableLblButtonTm_kyu(x).BackColor = Color.LightYellow
+                    KSKtableLblButtonTm_kyu(x).SetBounds(640 + (x - 2) * 75, 156, 76, 31)
+                Else
+                    Dim intRetsu As Integer = (x - 8) \ 12
+                    Dim intShi As Integer = (x - 8) Mod 12
+                    Dim intShiZ As Integer = intShi
+                    If intShi = 0 Then intShiZ = 12
+                    Dim intKyu As Integer
+                    If intRetsu < 3 Then
+                        intKyu = ((intRetsu Mod 3) * 3 + intShiZ) Mod 9
+                    Else
+                        intKyu = (10 - (intRetsu Mod 3) * 3 - intShiZ) Mod 9
+                        If intKyu < 0 Then intKyu = intKyu + 9
+                    End If
+                    KSKtableLblButtonTm_kyu(x).Text = c_KyuseiArry(intKyu)
+                    KSKtableLblButtonTm_kyu(x).SetBounds(640 + intRetsu * 75, 187 + ((intShi + 11) Mod 12) * 25, 76, 25)
+                End If
+                Me.TabPage2.Controls.Add(KSKtableLblButtonTm_kyu(x))
+            Next
+            ' 最初の選択解除が見出しの色を消さないよう、欄の先頭を指しておく
+            LblButtonSelectIndexTm_kanTgt = 5
+            LblButtonSelectIndexTm_kyuTgt = 8
+        Catch ex As Exception
+            MsgBox("エラーNo.8_2 KSKtableLabelTm_Load()")
+        End Try
+    End Sub
+
+
+    Private Function KSKtableLabelTm_New(ByVal strName As String) As System.Windows.Forms.Label
+        KSKtableLabelTm_New = New Label()
+        KSKtableLabelTm_New.Name = strName 'オプション名称
+        KSKtableLabelTm_New.BorderStyle = BorderStyle.FixedSingle
+        KSKtableLabelTm_New.BackColor = Color.White
+        KSKtableLabelTm_New.AutoSize = False
+        KSKtableLabelTm_New.Font = New System.Drawing.Font("MS UI Gothic", 11)
+        KSKtableLabelTm_New.TextAlign = ContentAlignment.MiddleCenter
+    End Function
+
+
+    Public Sub KSKtableLblButtonTm_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Try
+            Dim btn As Button = TryCast(sender, Button)
+
+            If Not btn Is Nothing Then
+                ' 名前の数字が時支。子は0時30分、丑は1時30分…亥は21時30分（分はForm1_Loadと同じMAXLblButton）。
+                Dim bl As Integer = Integer.Parse(btn.Name.Substring(5, 2))
+                Dim intHour As Integer = ((bl + 11) Mod 12) * 2 - 1
+                If intHour < 0 Then intHour = 0
+                currentTime = New DateTime(currentTime.Year, currentTime.Month, currentTime.Day, intHour, MAXLblButton, 0)
+
+                KSKtableLabel_Exp()
+            End If
+
+        Catch ex As Exception
+            MsgBox("エラーNo.8_3 KSKtableLblButtonTm_Click")
         End Try
     End Sub
 

@@ -412,6 +412,36 @@ Partial Public Class Form1
         Cursor.Current = Cursors.Default
         Exit Sub
     End Sub
+    '時刻一覧で、選択中の時支・日干の組・日支の組（遁）と、その交わる時干・時九星の欄を選択表示する
+    Private Sub KSKtableLabelTm_Exp()
+        Try
+            '前の選択を元の色に戻す
+            KSKtableLblButtonTm_shi(LblButtonSelectIndexTm_shi).BackColor = Color.White
+            KSKtableLblButtonTm_kan(LblButtonSelectIndexTm_kan).BackColor = Color.LightYellow
+            KSKtableLblButtonTm_kan(LblButtonSelectIndexTm_kanTgt).BackColor = Color.White
+            KSKtableLblButtonTm_kyu(LblButtonSelectIndexTm_kyu).BackColor = Color.LightYellow
+            KSKtableLblButtonTm_kyu(LblButtonSelectIndexTm_kyuTgt).BackColor = Color.White
+
+            Dim intShi As Integer = intCurrent_KanShiKyusei.intJnH
+            Dim intKumi As Integer = intCurrent_KanShiKyusei.intJkD Mod 5 : If intKumi = 0 Then intKumi = 5
+            Dim intRetsu As Integer = intCurrent_KanShiKyusei.intJnD Mod 3 : If intRetsu = 0 Then intRetsu = 3
+            If intCurrent_KanShiKyusei.boolYoton = False Then intRetsu = intRetsu + 3
+
+            LblButtonSelectIndexTm_shi = intShi
+            LblButtonSelectIndexTm_kan = intKumi - 1
+            LblButtonSelectIndexTm_kanTgt = 5 + (intKumi - 1) * 12 + intShi
+            LblButtonSelectIndexTm_kyu = 2 + intRetsu - 1
+            LblButtonSelectIndexTm_kyuTgt = 8 + (intRetsu - 1) * 12 + intShi
+
+            KSKtableLblButtonTm_shi(LblButtonSelectIndexTm_shi).BackColor = Color.Yellow
+            KSKtableLblButtonTm_kan(LblButtonSelectIndexTm_kan).BackColor = Color.Yellow
+            KSKtableLblButtonTm_kan(LblButtonSelectIndexTm_kanTgt).BackColor = Color.Yellow
+            KSKtableLblButtonTm_kyu(LblButtonSelectIndexTm_kyu).BackColor = Color.Yellow
+            KSKtableLblButtonTm_kyu(LblButtonSelectIndexTm_kyuTgt).BackColor = Color.Yellow
+        Catch ex As Exception
+            MsgBox("エラーNo.8 KSKtableLabelTm_Exp()")
+        End Try
+    End Sub
     ''' <summary>
     ''' Each era button moves the year list to that era's preset row. With or without Checked, the
     ''' table is rebuilt for the year in the list text. Integer.Parse expects the text to start with
@@ -490,12 +520,38 @@ Partial Public Class Form1
         Call KSKtableLabel_Exp()
 
     End Sub
+    '**** 年の選択に合わせて元号ラジオボタンを選択する（Checkedの設定ではClickは発生しない）
+    Private Sub LB_KyuDt_input_year_Click_child()
+        Dim intSel As Integer = LB_KyuDt_input_year.SelectedIndex
+        If intSel >= LB_KyuDt_input_year_Sel(4) Then
+            rbtn_KyuDt_Next.Checked = True
+        ElseIf intSel >= LB_KyuDt_input_year_Sel(3) Then
+            rbtn_KyuDt_Heisei.Checked = True
+        ElseIf intSel >= LB_KyuDt_input_year_Sel(2) Then
+            rbtn_KyuDt_Shouwa.Checked = True
+        ElseIf intSel >= LB_KyuDt_input_year_Sel(1) Then
+            rbtn_KyuDt_Taisyou.Checked = True
+        Else
+            rbtn_KyuDt_Meiji.Checked = True
+        End If
+    End Sub
+    '**** リストボックス；月
+    Private Sub LB_KyuDt_input_month_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LB_KyuDt_input_month.Click
+        Call YearOrMonthChangeCurretTimeset(currentTime.Year, LB_KyuDt_input_month.SelectedIndex + 1)
+        Call KSKtableLabel_Exp()
+    End Sub
+    '**** 年月を変更し、日・時・分は保持する（月末を超える日は月末日とする）
+    Private Sub YearOrMonthChangeCurretTimeset(ByVal intYear As Integer, ByVal intMonth As Integer)
+        Dim intDay As Integer = Math.Min(currentTime.Day, DateTime.DaysInMonth(intYear, intMonth))
+        currentTime = New DateTime(intYear, intMonth, intDay, currentTime.Hour, currentTime.Minute, 0)
+    End Sub
     '**** マウスの動きを検出する； Start
-    Private Sub LB_KyuDt_input_year_MouseHoverMove(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LB_KyuDt_input_year.MouseHover, LB_KyuDt_input_year.MouseMove
+    Private Sub LB_KyuDt_input_year_MouseHoverMove(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LB_KyuDt_input_year.MouseHover, LB_KyuDt_input_year.MouseMove, _
+          LB_KyuDt_input_month.MouseHover, LB_KyuDt_input_month.MouseMove
         Cursor.Current = Cursors.Hand
 
     End Sub
-    Private Sub LB_KyuDt_input_year_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LB_KyuDt_input_year.MouseLeave
+    Private Sub LB_KyuDt_input_year_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LB_KyuDt_input_year.MouseLeave, LB_KyuDt_input_month.MouseLeave
         Cursor.Current = Cursors.Default
 
     End Sub
