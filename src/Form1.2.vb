@@ -698,11 +698,11 @@ Partial Public Class Form1
                 If x < 2 Then
                     KSKtableLblButtonTm_kyu(x).Text = If(x = 0, "陽遁", "陰遁")
                     KSKtableLblButtonTm_kyu(x).BackColor = Color.MistyRose
-                    KSKtableLblButtonTm_kyu(x).SetBounds(640 + x * 225, 125, 226, 31)
+                    KSKtableLblButtonTm_kyu(x).SetBounds(640 + x * 150, 125, 151, 31)
                 ElseIf x < 8 Then
                     KSKtableLblButtonTm_kyu(x).Text = c_NisshiArry((x - 2) Mod 3)
                     KSKtableLblButtonTm_kyu(x).BackColor = Color.LightYellow
-                    KSKtableLblButtonTm_kyu(x).SetBounds(640 + (x - 2) * 75, 156, 76, 31)
+                    KSKtableLblButtonTm_kyu(x).SetBounds(640 + (x - 2) * 50, 156, 51, 31)
                 Else
                     Dim intRetsu As Integer = (x - 8) \ 12
                     Dim intShi As Integer = (x - 8) Mod 12
@@ -716,7 +716,7 @@ Partial Public Class Form1
                         If intKyu < 0 Then intKyu = intKyu + 9
                     End If
                     KSKtableLblButtonTm_kyu(x).Text = c_KyuseiArry(intKyu)
-                    KSKtableLblButtonTm_kyu(x).SetBounds(640 + intRetsu * 75, 187 + ((intShi + 11) Mod 12) * 25, 76, 25)
+                    KSKtableLblButtonTm_kyu(x).SetBounds(640 + intRetsu * 50, 187 + ((intShi + 11) Mod 12) * 25, 51, 25)
                 End If
                 Me.TabPage2.Controls.Add(KSKtableLblButtonTm_kyu(x))
             Next
@@ -735,7 +735,7 @@ Partial Public Class Form1
         KSKtableLabelTm_New.BorderStyle = BorderStyle.FixedSingle
         KSKtableLabelTm_New.BackColor = Color.White
         KSKtableLabelTm_New.AutoSize = False
-        KSKtableLabelTm_New.Font = New System.Drawing.Font("MS UI Gothic", 11)
+        KSKtableLabelTm_New.Font = New System.Drawing.Font("MS UI Gothic", 9)
         KSKtableLabelTm_New.TextAlign = ContentAlignment.MiddleCenter
     End Function
 
