@@ -486,6 +486,62 @@ Partial Public Class Form1
     End Sub
 
 
+    'テキストボックス表示タブ-----------------------------------------------------------
+    Private Sub btn_tab3_1_Click(sender As Object, e As EventArgs) Handles btn_tab3_1.Click
+        '選択中の干支九星を文末に追加し、カーソルを文末に置く
+        RichTextBox1.AppendText(lbl_KyuDt_1Day.Text & vbCrLf & lbl_KyuDt_1Kanshikyusei.Text & vbCrLf)
+        RichTextBox1.SelectionStart = RichTextBox1.TextLength
+        RichTextBox1.ScrollToCaret()
+    End Sub
+
+
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+        '消去
+        RichTextBox1.Clear()
+    End Sub
+
+
+    Private Sub btn_tab3_2_Click(sender As Object, e As EventArgs) Handles btn_tab3_2.Click
+        Try
+            'SaveFileDialogクラスのインスタンスを作成
+            Dim sfd As New SaveFileDialog()
+            Dim da As String = System.IO.Directory.GetCurrentDirectory()
+
+            sfd.FileName = currentTime.Year.ToString() & "年" & currentTime.Month.ToString() & "月" & currentTime.Day.ToString() & "日_" & TabPage3.Text
+            sfd.InitialDirectory = da & "\" & fld_txt & "\"
+            sfd.Filter = "テキストファイル(*.txt)|*.txt"
+            sfd.Title = "保存先のファイルを選択してください"
+            sfd.RestoreDirectory = True
+            'ファイルが存在しているときに警告メッセージを表示する
+            sfd.OverwritePrompt = True
+            sfd.CheckPathExists = True
+
+            If sfd.ShowDialog() = DialogResult.OK Then
+                System.IO.File.WriteAllText(sfd.FileName, RichTextBox1.Text)
+            End If
+
+        Catch ex As Exception
+            MessageBox.Show("エラーNo.** テキスト保存ができませんでした。")
+        End Try
+    End Sub
+
+
+    Private Sub コピーToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles コピーToolStripMenuItem.Click
+        RichTextBox1.Copy()
+    End Sub
+
+
+    Private Sub 切り取りToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 切り取りToolStripMenuItem.Click
+        RichTextBox1.Cut()
+    End Sub
+
+
+    Private Sub 貼り付けToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 貼り付けToolStripMenuItem.Click
+        '書式なしのテキストとして貼り付ける
+        RichTextBox1.Paste(DataFormats.GetFormat(DataFormats.UnicodeText))
+    End Sub
+
+
 #Region "KSKtableLabel作成とbindについて"
 
     '「干支-九星」と「的中」の枠を作成
