@@ -502,13 +502,15 @@ Partial Public Class Form1
     Private Sub grbx_KyuDt_Jidai_MouseHoverMove(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbtn_KyuDt_Meiji.MouseHover, _
           rbtn_KyuDt_Meiji.MouseMove, rbtn_KyuDt_Heisei.MouseHover, rbtn_KyuDt_Heisei.MouseMove, _
           rbtn_KyuDt_Shouwa.MouseHover, rbtn_KyuDt_Shouwa.MouseMove, _
-          rbtn_KyuDt_Taisyou.MouseHover, rbtn_KyuDt_Taisyou.MouseMove
+          rbtn_KyuDt_Taisyou.MouseHover, rbtn_KyuDt_Taisyou.MouseMove, _
+          rbtn_KyuDt_Next.MouseHover, rbtn_KyuDt_Next.MouseMove
         Cursor.Current = Cursors.Hand
     End Sub
     Private Sub grbx_KyuDt_Jidai_MouseHoverLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbtn_KyuDt_Meiji.MouseLeave, _
           rbtn_KyuDt_Heisei.MouseLeave, _
           rbtn_KyuDt_Shouwa.MouseLeave, _
-          rbtn_KyuDt_Taisyou.MouseLeave
+          rbtn_KyuDt_Taisyou.MouseLeave, _
+          rbtn_KyuDt_Next.MouseLeave
         Cursor.Current = Cursors.Default
     End Sub
     '**** リストボックス；年
