@@ -415,13 +415,14 @@ Partial Public Class Form1
 
 
     Private Sub Menu_SaveImage_Click(sender As Object, e As EventArgs) Handles Menu_SaveImage.Click
+        '現在の背景色
+        Dim bc As Color = Me.BackColor
+        Dim bmp As Bitmap = Nothing
         Try
-            '現在の背景色
-            Dim bc As Color = Me.BackColor
             '背景色を白にする
             Me.BackColor = Color.White
             'ビットマップの作成
-            Dim bmp As New Bitmap(Me.Width, Me.Height)
+            bmp = New Bitmap(Me.Width, Me.Height)
             'フォームを描画する
             Me.DrawToBitmap(bmp, New Rectangle(0, 0, Me.Width, Me.Height))
 
@@ -450,7 +451,7 @@ Partial Public Class Form1
 
             '[ファイルの種類]に表示される選択肢を指定する
             '指定しないとすべてのファイルが表示される
-            sfd.InitialDirectory = da & "\kanshikyuseifolder_picture\"
+            sfd.InitialDirectory = System.IO.Path.Combine(da, fld_pic)
             sfd.Filter = "イメージファイル(*.Png)|*.Png|イメージファイル(*.Jpeg)|*.Jpeg|イメージファイル(*.Bmp)|*.Bmp"
             '[ファイルの種類]ではじめに選択されるものを指定する
             sfd.FilterIndex = 2
@@ -475,13 +476,14 @@ Partial Public Class Form1
                     '処理なし
                 End If
             End If
-
-            '背景色を元に戻す
-            Me.BackColor = bc
-            bmp.Dispose()
+            sfd.Dispose()
 
         Catch ex As Exception
             MessageBox.Show("エラーNo.** 画像保存ができませんでした。")
+        Finally
+            '背景色を元に戻す
+            Me.BackColor = bc
+            If bmp IsNot Nothing Then bmp.Dispose()
         End Try
     End Sub
 

@@ -235,12 +235,17 @@ Public Class clsCalendarMtrl_KKp
                 ' Column 0 divided by 15 selects the name, so column 0 is expected to hold
                 ' multiples of 15. For example, 315 / 15 = 21.
                 SetsukibeforeBh.m_Simbol = c_SetsukiArry(Integer.Parse(m_rSetsuki(i)(0) / 15))
-                SetsukiafterBh.m_Year = Integer.Parse(m_rSetsuki(i + 1)(1))
-                SetsukiafterBh.m_Month = Integer.Parse(m_rSetsuki(i + 1)(2))
-                SetsukiafterBh.m_Day = Integer.Parse(m_rSetsuki(i + 1)(3))
-                SetsukiafterBh.m_Hour = Integer.Parse(m_rSetsuki(i + 1)(4))
-                SetsukiafterBh.m_Min = Integer.Parse(m_rSetsuki(i + 1)(5))
-                SetsukiafterBh.m_Simbol = c_SetsukiArry(Integer.Parse(m_rSetsuki(i + 1)(0) / 15))
+                If (i + 1) <= m_rSetsuki.Count - 1 Then
+                    SetsukiafterBh.m_Year = Integer.Parse(m_rSetsuki(i + 1)(1))
+                    SetsukiafterBh.m_Month = Integer.Parse(m_rSetsuki(i + 1)(2))
+                    SetsukiafterBh.m_Day = Integer.Parse(m_rSetsuki(i + 1)(3))
+                    SetsukiafterBh.m_Hour = Integer.Parse(m_rSetsuki(i + 1)(4))
+                    SetsukiafterBh.m_Min = Integer.Parse(m_rSetsuki(i + 1)(5))
+                    SetsukiafterBh.m_Simbol = c_SetsukiArry(Integer.Parse(m_rSetsuki(i + 1)(0) / 15))
+                Else
+                    '最終行の節起には次の行がないので、次節はブランクにしておく
+                    SetsukiafterBh = New Form1.YMDHM With {.m_Simbol = "ー"}
+                End If
 
                 SetsukibeforeBhI_cellsi = i                 '        のちのち拡張のために用意。
                 SetsukiafterBhI_cellsi = i + 1          '        のちのち拡張のために用意。
@@ -252,7 +257,10 @@ Public Class clsCalendarMtrl_KKp
             End If
         Next
         Me.dtSetsukibeforeBh = New Date(Me.SetsukibeforeBh.m_Year, Me.SetsukibeforeBh.m_Month, Me.SetsukibeforeBh.m_Day, Me.SetsukibeforeBh.m_Hour, Me.SetsukibeforeBh.m_Min, 0)
-        Me.dtSetsukiafterBh = New Date(Me.SetsukiafterBh.m_Year, Me.SetsukiafterBh.m_Month, Me.SetsukiafterBh.m_Day, Me.SetsukiafterBh.m_Hour, Me.SetsukiafterBh.m_Min, 0)
+        ' 次節がブランク（年が0）のときは日付にできないので、dt_Jisetsuは前の値のまま
+        If Me.SetsukiafterBh.m_Year > 0 Then
+            Me.dtSetsukiafterBh = New Date(Me.SetsukiafterBh.m_Year, Me.SetsukiafterBh.m_Month, Me.SetsukiafterBh.m_Day, Me.SetsukiafterBh.m_Hour, Me.SetsukiafterBh.m_Min, 0)
+        End If
     End Sub
 
     Private Sub calcMonthChuuki()
@@ -353,11 +361,13 @@ Public Class clsCalendarMtrl_KKp
         If m_Year <> m_rSetsuki(SpringbeforeBhI_cellsi)(1) Then
             m_BeforeSpringFlg = True
         Else
+            m_BeforeSpringFlg = False
         End If
         '節気か月節で比較して。節以前ならば、月節を１ずつ戻したものとスライド合わせすれば、誕生月がわかる局所
         If m_Month <> m_rSetsuki(SetsukibeforeBhI_cellsi)(2) Then
             m_BeforeSetsuFlg = True
         Else
+            m_BeforeSetsuFlg = False
         End If
     End Sub
 

@@ -114,6 +114,8 @@ Public Class clsTenpouRekiFrCSV
             ' chosen, and row I+1 supplies the result. An input exactly on a row's date therefore
             ' uses that row with a difference of zero.
             If m_JulianDay > TenpourekibeforeBhJD Then
+                '最終行より後の日付には、その日を含む行がない
+                If I = m_rTenpoureki.Count - 1 Then Exit For
                 TenpourekiafterBh.m_Year = Integer.Parse(m_rTenpoureki.Item(I + 1).Item(4))
                 TenpourekiafterBh.m_Month = Integer.Parse(m_rTenpoureki.Item(I + 1).Item(5))
                 TenpourekiafterBh.m_Day = Integer.Parse(m_rTenpoureki.Item(I + 1).Item(6))
@@ -134,10 +136,12 @@ Public Class clsTenpouRekiFrCSV
                 ' minute, so its string form parses as an integer. For example, column 3 holding
                 ' 30 with the next row's date 5 days ahead gives day 25.
                 m_QDay = Integer.Parse(m_rTenpoureki.Item(I + 1).Item(3)) - Integer.Parse(JDdiff)
-                Exit For
+                Exit Sub
             End If
 
         Next
+        '表の範囲外（最初の行の日付以前か、最終行の日付より後）。cQの値は前のまま
+        MessageBox.Show("旧暦計算エラー！範囲外！", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
     End Sub
 

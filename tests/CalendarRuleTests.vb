@@ -14,6 +14,10 @@ Public Class CalendarRuleTests
             Dim after As Form1.m_JJK = Calc(f, 2024, 2, 4, 17, 27).c_JJK
             Assert.Equal("癸卯四緑", before.m_JkY & before.m_JnY & before.m_KyuseiY)
             Assert.Equal("甲辰三碧", after.m_JkY & after.m_JnY & after.m_KyuseiY)
+            ' 同じオブジェクトで立春前・節入前の日のあとに計算しても、前の呼び出しのフラグが残らない
+            Dim cal As clsCalendarMtrl_KKp = Calc(f, 2024, 1, 3, 12, 0)
+            cal.calcCal(2024, 3, 10, 12, 0)
+            Assert.Equal("甲辰三碧丁卯四緑", cal.c_JJK.m_JkY & cal.c_JJK.m_JnY & cal.c_JJK.m_KyuseiY & cal.c_JJK.m_JkM & cal.c_JJK.m_JnM & cal.c_JJK.m_KyuseiM)
         End Using
     End Sub
 
@@ -30,6 +34,10 @@ Public Class CalendarRuleTests
             ' 1月の小寒前は前年12月の子月
             Dim jan As Form1.m_JJK = Calc(f, 2024, 1, 3, 12, 0).c_JJK
             Assert.Equal("甲子", jan.m_JkM & jan.m_JnM)
+            ' 節気表の最終行（2031-12-07 大雪）より後は、次節をブランクにして計算する
+            Dim last As clsCalendarMtrl_KKp = Calc(f, 2031, 12, 20, 12, 0)
+            Assert.Equal("大雪", last.c_Setsu.m_Simbol)
+            Assert.Equal("ー", last.c_Jisetsu.m_Simbol)
         End Using
     End Sub
 
@@ -88,6 +96,10 @@ Public Class CalendarRuleTests
             q.calcCal(True, False, 2023, 3, 21, 0, 0)
             Assert.Equal({2023, 2, 30}, {q.cQYear, q.cQMonth, q.cQDay})
             Assert.False(q.cQMonthLeap)
+            ' 旧暦表の範囲外（最終行2032-01-12より後、最初の行1898-02-20以前）はエラーを表示し、前の値のまま
+            Assert.True(AnswerDialog(f, "OK", Sub() q.calcCal(True, False, 2032, 2, 1, 0, 0)))
+            Assert.True(AnswerDialog(f, "OK", Sub() q.calcCal(True, False, 1898, 2, 1, 0, 0)))
+            Assert.Equal({2023, 2, 30}, {q.cQYear, q.cQMonth, q.cQDay})
             ' 月の一覧でも、月の途中で閏月に替わる（六曜は(月+日) Mod 6）
             ChooseYearMonth(f, 2023, 3)
             Assert.EndsWith("旧02/30先勝", Ctl(f, "KSK_B20").Text)

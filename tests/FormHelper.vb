@@ -40,6 +40,28 @@ Friend Module FormHelper
         Return CType(GetType(Form1).GetField(strField, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), ArrayList)
     End Function
 
+    ' ダイアログ（保存ダイアログ・メッセージボックス）が開いたら、strButtonのボタンを押す。押したときTrue
+    Friend Function AnswerDialog(f As Form1, strButton As String, action As Action) As Boolean
+        Dim answered As Boolean = False
+        Using tm As New Timer()
+            tm.Interval = 500
+            AddHandler tm.Tick, Sub()
+                                    For Each frm As Form In Application.OpenForms
+                                        Dim btn As Control() = frm.Controls.Cast(Of Control)().Where(Function(c) c.Text = strButton).ToArray()
+                                        If frm IsNot f AndAlso btn.Length > 0 Then
+                                            tm.Stop()
+                                            answered = True
+                                            CType(btn(0), Button).PerformClick()
+                                            Exit For
+                                        End If
+                                    Next
+                                End Sub
+            tm.Start()
+            action()
+        End Using
+        Return answered
+    End Function
+
     Friend Function NewCalendar(f As Form1) As clsCalendarMtrl_KKp
         Return New clsCalendarMtrl_KKp(Table(f, "csvRecords_rSetsuki"), Table(f, "csvRecords_rChuuki"), Table(f, "csvRecords_rDoyou"), Table(f, "csvRecords_rKyuseiton"))
     End Function

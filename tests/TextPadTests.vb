@@ -59,21 +59,7 @@ Public Class TextPadTests
             Dim strFile As String = Path.Combine(dir, "kanshikyuseifolder_text", "2024年2月10日_テキストボックス表示.txt")
             File.Delete(strFile)
             f.btn_tab3_1.PerformClick()
-            Using tm As New Timer()
-                tm.Interval = 500
-                AddHandler tm.Tick, Sub()
-                                        For Each frm As Form In Application.OpenForms
-                                            Dim btn As Control() = frm.Controls.Cast(Of Control)().Where(Function(c) c.Text = "Save").ToArray()
-                                            If frm IsNot f AndAlso btn.Length > 0 Then
-                                                tm.Stop()
-                                                CType(btn(0), Button).PerformClick()
-                                                Exit For
-                                            End If
-                                        Next
-                                    End Sub
-                tm.Start()
-                f.btn_tab3_2.PerformClick()
-            End Using
+            Assert.True(AnswerDialog(f, "Save", Sub() f.btn_tab3_2.PerformClick()))
             Assert.Equal(f.RichTextBox1.Text, File.ReadAllText(strFile))
         End Using
     End Sub

@@ -72,4 +72,21 @@ Public Class YearMonthDayTests
             Assert.StartsWith("2023(令和5)年2月28日", f.lbl_KyuDt_1Day.Text)
         End Using
     End Sub
+
+    ' メニューの表示画像保存：保存ダイアログで既定のファイル名のまま「Save」を押すと、画像フォルダーに保存される
+    <Fact()>
+    Public Sub SaveImageMenuWritesPictureFolder()
+        Using f As Form1 = ShowForm1()
+            ChooseYearMonth(f, 2024, 2)
+            ClickDay(f, 10)
+            Dim dir As String = Path.GetDirectoryName(GetType(Form1).Assembly.Location)
+            Directory.SetCurrentDirectory(dir)
+            Dim strFile As String = Path.Combine(dir, "kanshikyuseifolder_picture", "2024年2月10日_年月日一覧.Jpeg")
+            File.Delete(strFile)
+            Assert.True(AnswerDialog(f, "Save", Sub() f.Menu_SaveImage.PerformClick()))
+            Using img As Image = Image.FromFile(strFile)
+                Assert.Equal(f.Width, img.Width)
+            End Using
+        End Using
+    End Sub
 End Class
