@@ -325,7 +325,7 @@ Partial Class Form1
         '
         Me.lbl_KyuDt_2Kanshikyusei.AutoSize = True
         Me.lbl_KyuDt_2Kanshikyusei.Font = New System.Drawing.Font("MS UI Gothic", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.lbl_KyuDt_2Kanshikyusei.Location = New System.Drawing.Point(8, MAXLblButton)
+        Me.lbl_KyuDt_2Kanshikyusei.Location = New System.Drawing.Point(8, 30)
         Me.lbl_KyuDt_2Kanshikyusei.Margin = New System.Windows.Forms.Padding(4, 0, 4, 0)
         Me.lbl_KyuDt_2Kanshikyusei.Name = "lbl_KyuDt_2Kanshikyusei"
         Me.lbl_KyuDt_2Kanshikyusei.Size = New System.Drawing.Size(189, 20)

@@ -233,10 +233,10 @@ Partial Public Class Form1
         'ここから時刻取得、設定　'-----------------------------------------------------------------------------------------------------------
         Try
 
-            ' Minutes are forced to MAXLblButton (30) and seconds to 0, so adjustTime's
+            ' Minutes are forced to 30 and seconds to 0, so adjustTime's
             ' on-the-hour branch never applies here. Only the 23-hour roll-over does, e.g. 23:10
             ' on 3/31 becomes 00:30 on 4/1.
-            currentTime = New DateTime(startNowT.Year, startNowT.Month, startNowT.Day, startNowT.Hour, MAXLblButton, 0)
+            currentTime = New DateTime(startNowT.Year, startNowT.Month, startNowT.Day, startNowT.Hour, 30, 0)
             currentTime = adjustTime(currentTime)
 
         Catch ex As Exception
@@ -379,7 +379,7 @@ Partial Public Class Form1
         End If
         If adjustTime.Hour = 23 Then
             adjustTime = DateAdd(DateInterval.Day, 1, adjustTime)
-            adjustTime = New DateTime(adjustTime.Year, adjustTime.Month, adjustTime.Day, 0, MAXLblButton, 0)
+            adjustTime = New DateTime(adjustTime.Year, adjustTime.Month, adjustTime.Day, 0, 30, 0)
         End If
     End Function
 
@@ -552,10 +552,10 @@ Partial Public Class Form1
         Try
             ' Upper bound 11 gives 12 labels. Labels 0–5 form two columns of 160 px at y 240, 265
             ' and 290; labels 6–11 span 320 px below.
-            ReDim KSKtableLabel(11)
+            ReDim KSKtableLabel(MAXLabel)
             Dim t_x, t_y As Integer
             Dim x As Integer
-            For x = 0 To 11 Step 1
+            For x = 0 To MAXLabel Step 1
                 KSKtableLabel(x) = New Label()
 
                 KSKtableLabel(x).Name = "KSK_L" + x.ToString("00") 'オプション名称
@@ -602,7 +602,7 @@ Partial Public Class Form1
                     t_x = 10
                     ' Label 9 gets a 30 px step (395), then labels 10 and 11 follow at 420 and
                     ' 445.
-                    t_y = t_y + MAXLblButton
+                    t_y = t_y + 30
                 Else
                     KSKtableLabel(x).Width = 320
                     t_x = 10
@@ -803,11 +803,11 @@ Partial Public Class Form1
             Dim btn As Button = TryCast(sender, Button)
 
             If Not btn Is Nothing Then
-                ' 名前の数字が時支。子は0時30分、丑は1時30分…亥は21時30分（分はForm1_Loadと同じMAXLblButton）。
+                ' 名前の数字が時支。子は0時30分、丑は1時30分…亥は21時30分（分はForm1_Loadと同じ30分）。
                 Dim bl As Integer = Integer.Parse(btn.Name.Substring(5, 2))
                 Dim intHour As Integer = ((bl + 11) Mod 12) * 2 - 1
                 If intHour < 0 Then intHour = 0
-                currentTime = New DateTime(currentTime.Year, currentTime.Month, currentTime.Day, intHour, MAXLblButton, 0)
+                currentTime = New DateTime(currentTime.Year, currentTime.Month, currentTime.Day, intHour, 30, 0)
 
                 KSKtableLabel_Exp()
             End If
