@@ -86,8 +86,8 @@ Partial Public Class Form1
 
             '②フォルダーを参照チェック
             'True: 指定されたフォルダーは存在する / False: 指定されたフォルダーは存在しない
-            Dim chk_kanshikyuseifolder_picture As Boolean = System.IO.Directory.Exists(foldername & "\" & "kanshikyuseifolder_picture")
-            Dim chk_kanshikyuseifolder_text As Boolean = System.IO.Directory.Exists(foldername & "\" & "kanshikyuseifolder_text")
+            Dim chk_kanshikyuseifolder_picture As Boolean = System.IO.Directory.Exists(foldername & "\" & fld_pic)
+            Dim chk_kanshikyuseifolder_text As Boolean = System.IO.Directory.Exists(foldername & "\" & fld_txt)
 
             '③フォルダーがなければ、作成するか聞いて、拒否なら終了
             '保存フォルダーがない場合、作成する。
@@ -98,9 +98,9 @@ Partial Public Class Form1
                                         MessageBoxIcon.Exclamation,
                                         MessageBoxDefaultButton.Button2)
                 If fa = DialogResult.Yes Then
-                    Dim playListDirectory As String = foldername & "\" & "kanshikyuseifolder_picture"
+                    Dim savefoldername As String = foldername & "\" & fld_pic
                     Try
-                        System.IO.Directory.CreateDirectory(playListDirectory)
+                        System.IO.Directory.CreateDirectory(savefoldername)
                         MessageBox.Show("フォルダーを作成しました。")
                     Catch ex As Exception
                         MessageBox.Show("エラーNo.1_1 フォルダー作成に失敗しました。終了します。")
@@ -121,9 +121,9 @@ Partial Public Class Form1
                                         MessageBoxIcon.Exclamation,
                                         MessageBoxDefaultButton.Button2)
                 If fa = DialogResult.Yes Then
-                    Dim playListDirectory As String = foldername & "\" & "kanshikyuseifolder_text"
+                    Dim savefoldername As String = foldername & "\" & fld_txt
                     Try
-                        System.IO.Directory.CreateDirectory(playListDirectory)
+                        System.IO.Directory.CreateDirectory(savefoldername)
                         MessageBox.Show("フォルダーを作成しました。")
                     Catch ex As Exception
                         MessageBox.Show("エラーNo.1_1 フォルダー作成に失敗しました。終了します。")
