@@ -148,47 +148,14 @@ Partial Public Class Form1
             'リソースファイル(CSV)を取得します。
             '"西暦1912年ー(心得)"はリソースにおいて、Shift JISに変換
             '「西暦対応」「節気」「中気」「土用」中気」、「九星盤」、「天保暦と明治改暦の日」　を入れる行列
-            Dim r_seirekitaiou, r_setsuki, r_chuuki, r_doyou, r_kyuseiton, r_tenpoureki As Object
-            Dim s_seirekitaiou, s_setsuki, s_chuuki, s_doyou, s_kyuseiton, s_tenpoureki As String
-
-            r_seirekitaiou = My.Resources.r_seirekitaiou
-            ' & "" guarantees a String even if the resource returns Nothing.
-            s_seirekitaiou = Convert.ToString(r_seirekitaiou) & "" 'CSV文字列
-            r_seirekitaiou = ""
             ' CsvtextToArry catches its own errors, so a malformed table does not reach this
             ' catch.
-            CsvtextToArry(s_seirekitaiou, csvRecords_rSeirekitaiou) 'ArrayList
-            s_seirekitaiou = ""
-
-            r_setsuki = My.Resources.r_setsuki
-            s_setsuki = Convert.ToString(r_setsuki) & "" 'CSV文字列
-            r_setsuki = ""
-            CsvtextToArry(s_setsuki, csvRecords_rSetsuki) 'ArrayList
-            s_setsuki = ""
-
-            r_chuuki = My.Resources.r_chuuki
-            s_chuuki = Convert.ToString(r_chuuki) & "" 'CSV文字列
-            r_chuuki = ""
-            CsvtextToArry(s_chuuki, csvRecords_rChuuki) 'ArrayList
-            s_chuuki = ""
-
-            r_doyou = My.Resources.r_doyou
-            s_doyou = Convert.ToString(r_doyou) & "" 'CSV文字列
-            r_doyou = ""
-            CsvtextToArry(s_doyou, csvRecords_rDoyou) 'ArrayList
-            s_doyou = ""
-
-            r_kyuseiton = My.Resources.r_kyuseiton
-            s_kyuseiton = Convert.ToString(r_kyuseiton) & "" 'CSV文字列
-            r_kyuseiton = ""
-            CsvtextToArry(s_kyuseiton, csvRecords_rKyuseiton) 'ArrayList
-            s_kyuseiton = ""
-
-            r_tenpoureki = My.Resources.r_tenpoureki
-            s_tenpoureki = Convert.ToString(r_tenpoureki) & "" 'CSV文字列
-            r_tenpoureki = ""
-            CsvtextToArry(s_tenpoureki, csvRecords_rTenpoureki) 'ArrayList
-            s_tenpoureki = ""
+            CsvtextToArry(My.Resources.r_seirekitaiou, csvRecords_rSeirekitaiou) 'ArrayList
+            CsvtextToArry(My.Resources.r_setsuki, csvRecords_rSetsuki) 'ArrayList
+            CsvtextToArry(My.Resources.r_chuuki, csvRecords_rChuuki) 'ArrayList
+            CsvtextToArry(My.Resources.r_doyou, csvRecords_rDoyou) 'ArrayList
+            CsvtextToArry(My.Resources.r_kyuseiton, csvRecords_rKyuseiton) 'ArrayList
+            CsvtextToArry(My.Resources.r_tenpoureki, csvRecords_rTenpoureki) 'ArrayList
 
         Catch ex As Exception
             MessageBox.Show("エラーNo.1_2 CSVリソース取り込みに失敗しました。終了します。")
