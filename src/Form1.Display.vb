@@ -38,7 +38,7 @@ Partial Public Class Form1
 
             currentCalendarMtrl = New clsCalendarMtrl_KKp _
                 (csvRecords_rSetsuki, csvRecords_rChuuki, csvRecords_rDoyou, csvRecords_rKyuseiton)
-            currentCalendarMtrl.calcCal(CInt(currentTime.Year), CInt(currentTime.Month), CInt(currentTime.Day), CInt(currentTime.Hour), CInt(currentTime.Minute))
+            currentCalendarMtrl.calcCal(currentTime.Year, currentTime.Month, currentTime.Day, currentTime.Hour, currentTime.Minute)
             Current_KanShiKyusei = currentCalendarMtrl.c_JJK
             intCurrent_KanShiKyusei = currentCalendarMtrl.cintJJK
             lbl_KyuDt_1Kanshikyusei.Text = Current_KanShiKyusei.m_JkY & Current_KanShiKyusei.m_JnY & Current_KanShiKyusei.m_KyuseiY & "年 " _
@@ -59,7 +59,7 @@ Partial Public Class Form1
                 (csvRecords_rSetsuki, csvRecords_rChuuki, csvRecords_rDoyou, csvRecords_rKyuseiton)
             ' The month-end values are taken at 12:00, not at the current time, so the day cycle
             ' and star of that day are fixed to noon.
-            MendCalendarMtrl.calcCal(CInt(dt_Temp.Year), CInt(dt_Temp.Month), CInt(dt_Temp.Day), 12, 0)
+            MendCalendarMtrl.calcCal(dt_Temp.Year, dt_Temp.Month, dt_Temp.Day, 12, 0)
 
             c_Spring = MendCalendarMtrl.c_Spring
             c_Setsu = MendCalendarMtrl.c_Setsu
@@ -224,7 +224,7 @@ Partial Public Class Form1
 
             End If
 
-            Mendday = CInt(dt_Temp.Day)
+            Mendday = dt_Temp.Day
 
             Dim iMendday As Integer
             Dim intR_Mendday As Integer
@@ -233,12 +233,12 @@ Partial Public Class Form1
             Dim intJnD As Integer
             Dim intKyuseiD As Integer
 
-            iMendday = CInt(dt_Temp.Day)
+            iMendday = dt_Temp.Day
 
             ' intR_Mendday is the number of days the month falls short of 31. The lowest index
             ' cleared here is written again by the fill loop at 239, so only the buttons past the
             ' month end stay empty.
-            intR_Mendday = 31 - CInt(dt_Temp.Day)
+            intR_Mendday = 31 - dt_Temp.Day
             For intTE As Integer = MAXLblButton To MAXLblButton - intR_Mendday Step -1
                 KSKtableLblButton(intTE).Text = ""
             Next
@@ -342,7 +342,7 @@ Partial Public Class Form1
             KSKtableLblButton(LblButtonSelectIndex).BackColor = Color.White
             ' Button index is day minus one, so the 節入 day and the current day are marked on the
             ' same buttons the fill loop wrote.
-            LblButtonSelectSetsuIndex = CInt(c_Setsu.m_Day) - 1
+            LblButtonSelectSetsuIndex = c_Setsu.m_Day - 1
             KSKtableLblButton(LblButtonSelectSetsuIndex).BackColor = Color.Violet
             LblButtonSelectIndex = currentTime.Day - 1
             KSKtableLblButton(LblButtonSelectIndex).BackColor = Color.Yellow
@@ -362,7 +362,7 @@ Partial Public Class Form1
                 ' runs only when flgSetsu was set at 155.
                 MfirstCalendarMtrl = New clsCalendarMtrl_KKp _
                     (csvRecords_rSetsuki, csvRecords_rChuuki, csvRecords_rDoyou, csvRecords_rKyuseiton)
-                MfirstCalendarMtrl.calcCal(currentTime.Year, CInt(currentTime.Month), 1, 12, 0)
+                MfirstCalendarMtrl.calcCal(currentTime.Year, currentTime.Month, 1, 12, 0)
                 c_Doyou = MfirstCalendarMtrl.c_Doyou
                 If c_Doyou.m_Simbol = "夏土用" Then
                     KSKtableLabel(10).Text = "土用：" & c_Doyou.m_Year.ToString("0000") & "年 " _

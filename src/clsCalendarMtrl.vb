@@ -212,7 +212,7 @@ Public Class clsCalendarMtrl_KKp
         ' example, 2000-01-01 00:00 is 2451544.5, which gives 2451546, and mod 7 gives 6.
         w = Fix(m_JulianDay + 1.5)
 
-        intWeek = Integer.Parse(CStr(w Mod 7))
+        intWeek = CInt(w Mod 7)
         m_JJK.m_Week = c_JstrWeekArry(intWeek)
         intJJK.intWeek = intWeek
     End Sub
@@ -524,9 +524,9 @@ Public Class clsCalendarMtrl_KKp
         ' something else, and column 4 is the starting number. If no row is at or before the date,
         ' the day index stays 0.
         For i = m_rKyuseiton.Count - 1 To 1 Step -1
-            i_TonS_Y = Integer.Parse(CStr(m_rKyuseiton(i)(0)))
-            i_TonS_M = Integer.Parse(CStr(m_rKyuseiton(i)(1)))
-            i_TonS_D = Integer.Parse(CStr(m_rKyuseiton(i)(2)))
+            i_TonS_Y = Integer.Parse(m_rKyuseiton(i)(0))
+            i_TonS_M = Integer.Parse(m_rKyuseiton(i)(1))
+            i_TonS_D = Integer.Parse(m_rKyuseiton(i)(2))
             c_TonStartJ = CToJ.JulianDay(i_TonS_Y, i_TonS_M, i_TonS_D, 0, 0, 0)
             If mJDay0 >= c_TonStartJ Then
                 c_kyuseiKeika = Fix(mJDay0) - Fix(c_TonStartJ) '経過日数 
@@ -535,7 +535,7 @@ Public Class clsCalendarMtrl_KKp
                 intJJK.intTonStartM = i_TonS_M
                 intJJK.intTonStartD = i_TonS_D
                 If (i + 1) <= m_rKyuseiton.Count - 1 Then
-                    c_TonEndJ2 = Fix(CToJ.JulianDay(Integer.Parse(CStr(m_rKyuseiton(i + 1)(0))), Integer.Parse(CStr(m_rKyuseiton(i + 1)(1))), Integer.Parse(CStr(m_rKyuseiton(i + 1)(2))), 0, 0, 0)) - Fix(mJDay0)
+                    c_TonEndJ2 = Fix(CToJ.JulianDay(Integer.Parse(m_rKyuseiton(i + 1)(0)), Integer.Parse(m_rKyuseiton(i + 1)(1)), Integer.Parse(m_rKyuseiton(i + 1)(2)), 0, 0, 0)) - Fix(mJDay0)
                 Else
                     c_TonEndJ2 = 0
                 End If
