@@ -15,9 +15,9 @@ Partial Public Class Form1
         Dim flgSetsu As Boolean
         Dim Mend_KanShiKyusei As m_JJK
         Dim strQMonthLeap As String
-        Dim strTemp2 As String
+        Dim strRokuyou As String
         Dim strTon As String
-        Dim dt_Temp As Date
+        Dim dt_Mend As Date
 
         Cursor.Current = Cursors.WaitCursor
         Try
@@ -51,15 +51,15 @@ Partial Public Class Form1
                 & Current_KanShiKyusei.m_JkH & Current_KanShiKyusei.m_JnH & Current_KanShiKyusei.m_KyuseiH & "刻"
             '********** メンドウな計算; 月末値を求める
 
-            dt_Temp = New Date(currentTime.Year, currentTime.Month, 1, currentTime.Hour, currentTime.Minute, 0) 'この月の最初
-            dt_Temp = dt_Temp.AddMonths(1) '翌月の最初
-            dt_Temp = dt_Temp.AddDays(-1) 'この月の最後
+            dt_Mend = New Date(currentTime.Year, currentTime.Month, 1, currentTime.Hour, currentTime.Minute, 0) 'この月の最初
+            dt_Mend = dt_Mend.AddMonths(1) '翌月の最初
+            dt_Mend = dt_Mend.AddDays(-1) 'この月の最後
 
             MendCalendarMtrl = New clsCalendarMtrl_KKp _
                 (csvRecords_rSetsuki, csvRecords_rChuuki, csvRecords_rDoyou, csvRecords_rKyuseiton)
             ' The month-end values are taken at 12:00, not at the current time, so the day cycle
             ' and star of that day are fixed to noon.
-            MendCalendarMtrl.calcCal(dt_Temp.Year, dt_Temp.Month, dt_Temp.Day, 12, 0)
+            MendCalendarMtrl.calcCal(dt_Mend.Year, dt_Mend.Month, dt_Mend.Day, 12, 0)
 
             c_Spring = MendCalendarMtrl.c_Spring
             c_Setsu = MendCalendarMtrl.c_Setsu
@@ -73,7 +73,7 @@ Partial Public Class Form1
 
             currentQreki = New clsTenpouRekiFrCSV(csvRecords_rTenpoureki)
             ' The lunar date is taken at 0:00 of the month end, unlike the noon used at 57.
-            currentQreki.calcCal(HIop, False, dt_Temp.Year, dt_Temp.Month, dt_Temp.Day, 0, 0)
+            currentQreki.calcCal(HIop, False, dt_Mend.Year, dt_Mend.Month, dt_Mend.Day, 0, 0)
             intQYear = currentQreki.cQYear
             QMonthLeap = currentQreki.cQMonthLeap
             intQMonth = currentQreki.cQMonth
@@ -86,43 +86,43 @@ Partial Public Class Form1
             End If
             ' The six-day sign index is (lunar month + lunar day) Mod 6, e.g. month 3, day 5 gives
             ' 2. It is worked out again for every row at 288.
-            strTemp2 = c_RokuyouArry((intQMonth + intQDay) Mod 6)
+            strRokuyou = c_RokuyouArry((intQMonth + intQDay) Mod 6)
 
             '********** 前年、前月を求める、上段の文字色を変える; 前年値
             intI = currentTime.Year - Integer.Parse(csvRecords_rSeirekitaiou(0)(0))
             currentWareki = csvRecords_rSeirekitaiou(intI)(1)
             KSKtableLabel(2).Text = currentTime.Year.ToString & "(" & currentWareki & ")" & "年"
             KSKtableLabel(2).BackColor = Color.Yellow
-            Dim intNEFCY, intNEFCM, intNEFCD As Integer
+            Dim intJkY, intJnY, intKyuseiY As Integer
 
-            intNEFCY = intMend_KanShiKyusei.intJkY
-            intNEFCM = intMend_KanShiKyusei.intJnY
-            intNEFCD = intMend_KanShiKyusei.intKyuseiY
+            intJkY = intMend_KanShiKyusei.intJkY
+            intJnY = intMend_KanShiKyusei.intJnY
+            intKyuseiY = intMend_KanShiKyusei.intKyuseiY
 
             '*****  前年値を求める Start
-            Dim intFY_NEFCY, intFY_NEFCM, intFY_NEFCD As Integer
+            Dim intFY_JkY, intFY_JnY, intFY_KyuseiY As Integer
             ' In January the month-end values are treated as last year's. This year's value is
             ' then one stem and one branch ahead and one star back, e.g. 0,0,0 gives 1,1,8. In
             ' other months the month end is this year, and last year's value is one stem and one
             ' branch back and one star ahead.
             If currentTime.Month = 1 Then
-                intFY_NEFCY = intNEFCY : intFY_NEFCM = intNEFCM : intFY_NEFCD = intNEFCD
+                intFY_JkY = intJkY : intFY_JnY = intJnY : intFY_KyuseiY = intKyuseiY
 
                 ' Stems wrap at 10, branches at 12 and stars at 9. The yearly star runs opposite
                 ' to the stems.
-                intNEFCY = intNEFCY + 1 : If intNEFCY > 9 Then intNEFCY = intNEFCY - 10
-                intNEFCM = intNEFCM + 1 : If intNEFCM > 11 Then intNEFCM = intNEFCM - 12
-                intNEFCD = intNEFCD - 1 : If intNEFCD < 0 Then intNEFCD = intNEFCD + 9
+                intJkY = intJkY + 1 : If intJkY > 9 Then intJkY = intJkY - 10
+                intJnY = intJnY + 1 : If intJnY > 11 Then intJnY = intJnY - 12
+                intKyuseiY = intKyuseiY - 1 : If intKyuseiY < 0 Then intKyuseiY = intKyuseiY + 9
             Else
-                intFY_NEFCY = intNEFCY - 1 : If intFY_NEFCY < 0 Then intFY_NEFCY = intFY_NEFCY + 10 ' 前年値を求める
-                intFY_NEFCM = intNEFCM - 1 : If intFY_NEFCM < 0 Then intFY_NEFCM = intFY_NEFCM + 12 ' 前年値を求める
-                intFY_NEFCD = intNEFCD + 1 : If intFY_NEFCD > 8 Then intFY_NEFCD = intFY_NEFCD - 9
+                intFY_JkY = intJkY - 1 : If intFY_JkY < 0 Then intFY_JkY = intFY_JkY + 10 ' 前年値を求める
+                intFY_JnY = intJnY - 1 : If intFY_JnY < 0 Then intFY_JnY = intFY_JnY + 12 ' 前年値を求める
+                intFY_KyuseiY = intKyuseiY + 1 : If intFY_KyuseiY > 8 Then intFY_KyuseiY = intFY_KyuseiY - 9
 
             End If
             '*****  前年値を求める End
 
-            KSKtableLabel(4).Text = c_JkArry(intNEFCY) & c_JnArry(intNEFCM) & " " & c_KyuseiArry(intNEFCD) & " 年"
-            KSKtableLabel(0).Text = "前年：" & c_JkArry(intFY_NEFCY) & c_JnArry(intFY_NEFCM) & " " & c_KyuseiArry(intFY_NEFCD) & " 年"
+            KSKtableLabel(4).Text = c_JkArry(intJkY) & c_JnArry(intJnY) & " " & c_KyuseiArry(intKyuseiY) & " 年"
+            KSKtableLabel(0).Text = "前年：" & c_JkArry(intFY_JkY) & c_JnArry(intFY_JnY) & " " & c_KyuseiArry(intFY_KyuseiY) & " 年"
 
             '********** 前年、前月を求める、上段の文字色を変える; 前月値
 
@@ -130,18 +130,18 @@ Partial Public Class Form1
             KSKtableLabel(3).BackColor = Color.Yellow
 
             '*****  前月値を求める Start
-            Dim intFYNEFCY, intFYNEFCM, intFYNEFCD As Integer
+            Dim intFM_JkM, intFM_JnM, intFM_KyuseiM As Integer
 
             KSKtableLabel(5).Text = Mend_KanShiKyusei.m_JkM & Mend_KanShiKyusei.m_JnM & " " & Mend_KanShiKyusei.m_KyuseiM & " 月"
             ' The previous month is one stem back, one branch back and one star ahead, e.g. stem
             ' 0, branch 0, star 8 gives 9, 11, 0.
-            intFYNEFCY = intMend_KanShiKyusei.intJkM : intFYNEFCY = intFYNEFCY - 1 : If intFYNEFCY < 0 Then intFYNEFCY = intFYNEFCY + 10 '前月を求める
-            intFYNEFCM = intMend_KanShiKyusei.intJnM : intFYNEFCM = intFYNEFCM - 1 : If intFYNEFCM < 0 Then intFYNEFCM = intFYNEFCM + 12 '前月を求める
-            intFYNEFCD = intMend_KanShiKyusei.intKyuseiM : intFYNEFCD = intFYNEFCD + 1 : If intFYNEFCD > 8 Then intFYNEFCD = intFYNEFCD - 9 '前月を求める
+            intFM_JkM = intMend_KanShiKyusei.intJkM : intFM_JkM = intFM_JkM - 1 : If intFM_JkM < 0 Then intFM_JkM = intFM_JkM + 10 '前月を求める
+            intFM_JnM = intMend_KanShiKyusei.intJnM : intFM_JnM = intFM_JnM - 1 : If intFM_JnM < 0 Then intFM_JnM = intFM_JnM + 12 '前月を求める
+            intFM_KyuseiM = intMend_KanShiKyusei.intKyuseiM : intFM_KyuseiM = intFM_KyuseiM + 1 : If intFM_KyuseiM > 8 Then intFM_KyuseiM = intFM_KyuseiM - 9 '前月を求める
 
             '*****  前月値を求める End
 
-            KSKtableLabel(1).Text = "前月：" & c_JkArry(intFYNEFCY) & c_JnArry(intFYNEFCM) & " " & c_KyuseiArry(intFYNEFCD) & " 月"
+            KSKtableLabel(1).Text = "前月：" & c_JkArry(intFM_JkM) & c_JnArry(intFM_JnM) & " " & c_KyuseiArry(intFM_KyuseiM) & " 月"
 
 
             '********** 節入、中節、次節、立春を求める
@@ -224,7 +224,7 @@ Partial Public Class Form1
 
             End If
 
-            Mendday = dt_Temp.Day
+            Mendday = dt_Mend.Day
 
             Dim iMendday As Integer
             Dim intR_Mendday As Integer
@@ -233,12 +233,12 @@ Partial Public Class Form1
             Dim intJnD As Integer
             Dim intKyuseiD As Integer
 
-            iMendday = dt_Temp.Day
+            iMendday = dt_Mend.Day
 
             ' intR_Mendday is the number of days the month falls short of 31. The lowest index
             ' cleared here is written again by the fill loop at 239, so only the buttons past the
             ' month end stay empty.
-            intR_Mendday = 31 - dt_Temp.Day
+            intR_Mendday = 31 - dt_Mend.Day
             For intTE As Integer = MAXLblButton To MAXLblButton - intR_Mendday Step -1
                 KSKtableLblButton(intTE).Text = ""
             Next
@@ -266,7 +266,7 @@ Partial Public Class Form1
             For intI = MAXLblButton - intR_Mendday To 0 Step -1
                 KSKtableLblButton(intI).Text = currentTime.Month.ToString("00") & "/" & iMendday.ToString("00") _
                     & "(" & c_JstrWeekArry(intWeek) & ") " & c_JkArry(intJkD) & c_JnArry(intJnD) & " " _
-                    & c_KyuseiArry(intKyuseiD) & " 旧" & strQMonthLeap & intQMonth.ToString("00") & "/" & intQDay.ToString("00") & strTemp2
+                    & c_KyuseiArry(intKyuseiD) & " 旧" & strQMonthLeap & intQMonth.ToString("00") & "/" & intQDay.ToString("00") & strRokuyou
 
                 iMendday = iMendday - 1
 
@@ -319,7 +319,7 @@ Partial Public Class Form1
                     End If
                 Else
                 End If
-                strTemp2 = c_RokuyouArry((intQMonth + intQDay) Mod 6)
+                strRokuyou = c_RokuyouArry((intQMonth + intQDay) Mod 6)
             Next
             '********** 表示を完了する
 
