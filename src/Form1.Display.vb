@@ -26,8 +26,8 @@ Partial Public Class Form1
             '***** 表示基準時の年の和暦を取得する
             Dim intI As Integer
             ' This assumes one row per year in csvRecords_rSeirekitaiou, starting at the year in
-            ' row 0. A year before that row gives a negative index, and the exception is caught at
-            ' 354.
+            ' row 0. A year before that row gives a negative index, and the exception is caught by
+            ' the Catch at the end of this Sub.
             intI = currentTime.Year - Integer.Parse(csvRecords_rSeirekitaiou(0)(0))
             currentWareki = csvRecords_rSeirekitaiou(intI)(1)
             lbl_KyuDt_1Day.Text = currentTime.Year.ToString & "(" & currentWareki & ")" & "年" & currentTime.Month.ToString & "月" & currentTime.Day.ToString & "日" _
@@ -72,7 +72,7 @@ Partial Public Class Form1
             intMend_KanShiKyusei = MendCalendarMtrl.cintJJK
 
             currentQreki = New clsTenpouRekiFrCSV(csvRecords_rTenpoureki)
-            ' The lunar date is taken at 0:00 of the month end, unlike the noon used at 57.
+            ' The lunar date is taken at 0:00 of the month end, unlike the noon used for MendCalendarMtrl.
             currentQreki.calcCal(HIop, False, dt_Mend.Year, dt_Mend.Month, dt_Mend.Day, 0, 0)
             intQYear = currentQreki.cQYear
             QMonthLeap = currentQreki.cQMonthLeap
@@ -85,7 +85,7 @@ Partial Public Class Form1
                 strQMonthLeap = ""
             End If
             ' The six-day sign index is (lunar month + lunar day) Mod 6, e.g. month 3, day 5 gives
-            ' 2. It is worked out again for every row at 288.
+            ' 2. It is worked out again for every row in the fill loop below.
             strRokuyou = c_RokuyouArry((intQMonth + intQDay) Mod 6)
 
             '********** 前年、前月を求める、上段の文字色を変える; 前年値
@@ -169,7 +169,7 @@ Partial Public Class Form1
             '********** 立春、立夏、立秋、立冬start
             If c_Setsu.m_Simbol = "立夏" Or c_Setsu.m_Simbol = "立秋" Or c_Setsu.m_Simbol = "立冬" Or c_Setsu.m_Simbol = "立春" Then
                 ' When the month's 節入 is one of the four 立 terms, label 10 is skipped here. It is
-                ' filled at 318 from day 1 of the month instead of the month end.
+                ' filled in the 土用表示 step below from day 1 of the month instead of the month end.
                 flgSetsu = True
             End If
 
@@ -236,7 +236,7 @@ Partial Public Class Form1
             iMendday = dt_Mend.Day
 
             ' intR_Mendday is the number of days the month falls short of 31. The lowest index
-            ' cleared here is written again by the fill loop at 239, so only the buttons past the
+            ' cleared here is written again by the fill loop below, so only the buttons past the
             ' month end stay empty.
             intR_Mendday = 31 - dt_Mend.Day
             For intTE As Integer = MAXLblButton To MAXLblButton - intR_Mendday Step -1
@@ -325,7 +325,7 @@ Partial Public Class Form1
 
             If currentTime < dt_Spring Or currentTime.Month = 1 Then
                 ' The previous-year label stays highlighted before 立春 and for the whole of
-                ' January. This matches the January case at 96.
+                ' January. This matches the January case of 前年値.
                 KSKtableLabel(0).BackColor = Color.Yellow : KSKtableLabel(4).BackColor = Color.LightGray
             Else
                 KSKtableLabel(0).BackColor = Color.LightGray : KSKtableLabel(4).BackColor = Color.Yellow
@@ -359,7 +359,7 @@ Partial Public Class Form1
             '***** 土用表示
             If flgSetsu = True Then
                 ' Here the 土用 is taken from day 1 at noon rather than the month end. This branch
-                ' runs only when flgSetsu was set at 155.
+                ' runs only when flgSetsu was set at the 立 check above.
                 MfirstCalendarMtrl = New clsCalendarMtrl_KKp _
                     (csvRecords_rSetsuki, csvRecords_rChuuki, csvRecords_rDoyou, csvRecords_rKyuseiton)
                 MfirstCalendarMtrl.calcCal(currentTime.Year, currentTime.Month, 1, 12, 0)
@@ -407,7 +407,7 @@ Partial Public Class Form1
         '***** 掛図の表示
         Call KSKZu()
 
-        ' The wait cursor set at 22 is reset here, after the Try, so an error does not leave it
+        ' The wait cursor set at the top of this Sub is reset here, after the Try, so an error does not leave it
         ' on.
         Cursor.Current = Cursors.Default
         Exit Sub
