@@ -4,12 +4,6 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
 
-    '「西暦対応」、「節気」、「中気」、「土用」、「九星盤」、「天保暦と明治改暦の日」を入れる行列。
-
-
-    '自作構造体'干支・九星'にカレンダー情報を追加したもの
-
-
 #Region "テーブルラベル"
 #End Region
 

@@ -10,6 +10,7 @@ Partial Public Class Form1
         Public m_Simbol As String
     End Structure
 
+    '自作構造体'干支・九星'にカレンダー情報を追加したもの
     ''' <summary>
     ''' As a Structure, assignment copies every field, so changing a copy leaves the source
     ''' unchanged.

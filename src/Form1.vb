@@ -7,6 +7,7 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
     '暦データのCSV関連　ここから
+    '「西暦対応」、「節気」、「中気」、「土用」、「九星盤」、「天保暦と明治改暦の日」を入れる行列。
     Private csvRecords_rSeirekitaiou As New ArrayList()
     ''' <summary>
     ''' ArrayList stores Object, so each record has to be cast back to its type when read. A wrong
